@@ -37,7 +37,7 @@ Public Class frmSite_Reassign
             End If
         Next
 
-        SaveData(False)
+        Link.SaveData(False)
 
         ' i still points at the moved link only because Exit For left the loop at the match.
         MsgBox(LNKD(i).URL & " has been reassigned to category " & cboReassign.Text & ".", _

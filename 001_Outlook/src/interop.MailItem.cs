@@ -1,0 +1,11 @@
+namespace Outlook
+{
+    using System;
+
+    /// <summary>
+    /// A mail message.
+    /// </summary>
+    public interface MailItem
+    {
+    }
+}

@@ -1,0 +1,11 @@
+namespace Outlook
+{
+    using System;
+
+    /// <summary>
+    /// Kind of attachment.
+    /// </summary>
+    public enum OlAttachmentType
+    {
+    }
+}

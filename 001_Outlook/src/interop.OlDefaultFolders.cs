@@ -1,0 +1,12 @@
+namespace Outlook
+{
+    using System;
+
+    /// <summary>
+    /// Standard folders for GetDefaultFolder.
+    /// </summary>
+    public enum OlDefaultFolders
+    {
+        olFolderOutbox = 4
+    }
+}

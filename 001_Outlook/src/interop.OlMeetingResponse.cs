@@ -1,0 +1,11 @@
+namespace Outlook
+{
+    using System;
+
+    /// <summary>
+    /// Answer to a meeting request.
+    /// </summary>
+    public enum OlMeetingResponse
+    {
+    }
+}

@@ -1,0 +1,11 @@
+namespace Outlook
+{
+    using System;
+
+    /// <summary>
+    /// How an appointment repeats.
+    /// </summary>
+    public interface RecurrencePattern
+    {
+    }
+}

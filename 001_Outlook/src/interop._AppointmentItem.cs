@@ -1,0 +1,11 @@
+namespace Outlook
+{
+    using System;
+
+    /// <summary>
+    /// Appointment members.
+    /// </summary>
+    public interface _AppointmentItem
+    {
+    }
+}

@@ -1,0 +1,11 @@
+namespace Outlook
+{
+    using System;
+
+    /// <summary>
+    /// Contact members.
+    /// </summary>
+    public interface _ContactItem
+    {
+    }
+}

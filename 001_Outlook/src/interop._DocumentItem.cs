@@ -1,0 +1,11 @@
+namespace Outlook
+{
+    using System;
+
+    /// <summary>
+    /// Document item members.
+    /// </summary>
+    public interface _DocumentItem
+    {
+    }
+}
