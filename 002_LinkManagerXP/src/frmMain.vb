@@ -398,6 +398,7 @@ Public Class frmMain
 
         ' Reload List of sites
         lstCategories_SelectedIndexChanged(sender, e)
+        sbSiteTotal.Text = "Site Total: " & CStr(Link.LNK_DIAG.UBound)
 
         ' The row to reselect after the reload is taken from Globals.LinkID.
         For IRowSel = 1 To msfLinks.Rows - 1
@@ -408,8 +409,6 @@ Public Class frmMain
                 End If
             Next
         Next IRowSel
-
-        sbSiteTotal.Text = "Site Total: " & CStr(Link.LNK_DIAG.UBound)
     End Sub
 
     Private Sub mnuSites_Delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSites_Delete.Click, mnuContext_Delete.Click
@@ -1007,6 +1006,8 @@ Next_:  Next A
 
         Category.LoadData(False)
         Link.LoadData(False)
+        ' The reloaded save's timestamp becomes the one compared against, so it reloads only once.
+        Globals.ShareData.TimeStamp = AfterTimeStamp
         ' Index 0 is named "<ALL>" again after every reload, because the grid and selection code
         ' treat it as the show-everything entry.
         Category.CATD(0).Name = "<ALL>"

@@ -8,6 +8,7 @@ Friend Module Harness
 
     Private ReadOnly Pending As New Queue(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Private WithEvents Answerer As Timer
+    Private Handled As Form
 
     ''' <summary>
     ''' Makes an empty working folder (the program's data path lies below it), clears the settings and
@@ -22,6 +23,7 @@ Friend Module Harness
         Catch ex As ArgumentException
         End Try
         Pending.Clear()
+        Handled = Nothing
         Category.CAT_DIAG = New Category.CategoryDiagnostics
         Link.LNK_DIAG = New Link.LinkDiagnostics
         ReDim Category.CATD(99)
@@ -67,16 +69,20 @@ Friend Module Harness
         Next
     End Sub
 
+    ''' <summary>
+    ''' The action runs from the form's message queue rather than inside the tick, so that a dialog it
+    ''' opens in turn can be answered by the next tick.
+    ''' </summary>
     Private Sub Answerer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Answerer.Tick
         Dim Shown As Form = Nothing
-        If Pending.Count = 0 Then Exit Sub
+        If Pending.Count = 0 Then Answerer.Stop() : Exit Sub
         For Each Candidate As Form In Application.OpenForms
-            If Candidate.Visible AndAlso Pending.Peek().Key(Candidate) Then Shown = Candidate
+            If Candidate.Visible AndAlso Candidate IsNot Handled AndAlso Pending.Peek().Key(Candidate) Then Shown = Candidate
         Next
         If Shown Is Nothing Then Exit Sub
-        Answerer.Stop()
-        Pending.Dequeue().Value.Invoke(Shown)
-        If Pending.Count > 0 Then Answerer.Start()
+        Handled = Shown
+        Dim Act As Action(Of Form) = Pending.Dequeue().Value
+        Shown.BeginInvoke(New Action(Sub() Act(Shown)))
     End Sub
 
     ''' <summary>
