@@ -9,6 +9,7 @@ Friend Module Harness
     Private ReadOnly Pending As New Queue(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Private WithEvents Answerer As Timer
     Private Handled As Form
+    Private LastFolder As String
 
     ''' <summary>
     ''' Makes an empty working folder (the program's data path lies below it), clears the settings and
@@ -18,6 +19,8 @@ Friend Module Harness
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "lmxp-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Folder)
         Environment.CurrentDirectory = Folder
+        If LastFolder IsNot Nothing Then Directory.Delete(LastFolder, True)
+        LastFolder = Folder
         Try
             DeleteSetting("Jalveto")
         Catch ex As ArgumentException
