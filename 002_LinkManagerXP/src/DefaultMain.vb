@@ -45,9 +45,11 @@ Module DefaultMain
         Dim y As frmMain
 
         x.ShowDialog()
+        x.Dispose()
         LoadData()
         y = New frmMain
         y.ShowDialog()
+        y.Dispose()
         ' These run only after the main form closes, so the counter report, the registry settings
         ' and the backup all reflect the finished session.
         WriteProcedureCounters()

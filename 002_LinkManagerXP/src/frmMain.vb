@@ -309,6 +309,7 @@ Public Class frmMain
                     Globals.LinkName = Link.LNKD(IOnlineUser).Name
                     OpenLink = New frmConnecting
                     OpenLink.ShowDialog()
+                    OpenLink.Dispose()
 
                     ' Saved after the modal dialog closes, so the new visit counts reach the data
                     ' file.
@@ -333,6 +334,7 @@ Public Class frmMain
                         Dim LoginPassword As frmSite_LoginPassword
                         LoginPassword = New frmSite_LoginPassword
                         LoginPassword.ShowDialog()
+                        LoginPassword.Dispose()
                         Exit Sub
                     End If
 
@@ -357,6 +359,7 @@ Public Class frmMain
         Globals.LinkID = Globals.AssignNumberToLinkID(msfLinks.get_TextMatrix(msfLinks.RowSel, CInt(Column.SiteName)))
         frmSiteEditConst = New frmSite_Edit
         frmSiteEditConst.ShowDialog()
+        frmSiteEditConst.Dispose()
 
         lstCategories_SelectedIndexChanged(sender, e)
 
@@ -395,6 +398,7 @@ Public Class frmMain
         Globals.Category = CStr(lstCategories.SelectedItem)
         frmSiteAddConst = New frmSite_Add
         frmSiteAddConst.ShowDialog()
+        frmSiteAddConst.Dispose()
 
         ' Reload List of sites
         lstCategories_SelectedIndexChanged(sender, e)
@@ -433,6 +437,7 @@ Public Class frmMain
 
         AddCategory = New frmCategory_Add
         AddCategory.ShowDialog()
+        AddCategory.Dispose()
 
         lstCategories.Items.Clear()
         For ICategoryCount = 0 To Category.CAT_DIAG.UBound
@@ -447,6 +452,7 @@ Public Class frmMain
 
         DeleteCategory = New frmCategory_Delete
         DeleteCategory.ShowDialog()
+        DeleteCategory.Dispose()
 
         lstCategories.Items.Clear()
         For ICategoryCount = 0 To Category.CAT_DIAG.UBound
@@ -466,6 +472,7 @@ Public Class frmMain
 
         frmSiteReassignConst = New frmSite_Reassign
         frmSiteReassignConst.ShowDialog()
+        frmSiteReassignConst.Dispose()
 
         ' Reload List of sites
         lstCategories_SelectedIndexChanged(sender, e)
@@ -989,6 +996,7 @@ Next_:  Next A
         Dim SiteCount As frmSite_Count
         SiteCount = New frmSite_Count
         SiteCount.ShowDialog()
+        SiteCount.Dispose()
     End Sub
 
     Private Sub tmrRefresh_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrRefresh.Tick

@@ -24,8 +24,8 @@ Public Class frmSite_Add
             cboCategory.Items.Add(CATD(i).Name)
         Next
 
-        ' "<ALL>" is not in the list, so the first category is the default then.
-        If cboCategory.Items.Contains(Globals.Category) Then
+        ' With "<ALL>" (not in the list) or no category selected, the first category is the default.
+        If Globals.Category <> "" AndAlso cboCategory.Items.Contains(Globals.Category) Then
             cboCategory.Text = Globals.Category
         Else
             cboCategory.Text = CATD(1).Name

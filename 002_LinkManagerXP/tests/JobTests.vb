@@ -169,11 +169,21 @@ Public Class JobTests
             Assert.Equal("BBC,CNN,Fox News,MSNBC", GridColumn(Main.msfLinks, 1))
             Assert.Equal(1, Main.msfLinks.RowSel)
             Assert.Equal("Site Total: 12", Main.sbSiteTotal.Text)
+            Dim Added As Integer = LinkNamed("BBC")
+            Assert.Equal(Category.CATD(4).CategoryID, Link.LNKD(Added).CategoryID)
+            Assert.Equal(Link_Manager_XP.Globals.LinkID, Link.LNKD(Added).LinkID)
+            Assert.Contains("|BBC|http://www.bbc.co.uk|", ReadText(Link.LNK_DIAG.File_01))
+
+            ' With no category selected the site goes to the first category.
+            Main.lstCategories.SelectedIndex = -1
+            WhenShown(Of frmSite_Add)(Sub(Dialog)
+                                          Dialog.txtName.Text = "Ask"
+                                          Dialog.txtURL.Text = "http://www.ask.com"
+                                          Dialog.cmdAdd.PerformClick()
+                                      End Sub)
+            Main.mnuSites_Add.PerformClick()
         End Using
-        Dim Added As Integer = LinkNamed("BBC")
-        Assert.Equal(Category.CATD(4).CategoryID, Link.LNKD(Added).CategoryID)
-        Assert.Equal(Link_Manager_XP.Globals.LinkID, Link.LNKD(Added).LinkID)
-        Assert.Contains("|BBC|http://www.bbc.co.uk|", ReadText(Link.LNK_DIAG.File_01))
+        Assert.Equal(Category.CATD(1).CategoryID, Link.LNKD(LinkNamed("Ask")).CategoryID)
     End Sub
 
     <Fact>
@@ -281,14 +291,18 @@ Public Class JobTests
     <Fact>
     Public Sub AddCategory_AddsAndSavesIt()
         StartFresh()
+        Dim Shown As Form = Nothing
         Using Main As frmMain = OpenMain()
             WhenShown(Of frmCategory_Add)(Sub(Dialog)
+                                              Shown = Dialog
                                               Dialog.txtAdd.Text = " Blogs "
                                               Dialog.cmdAdd.PerformClick()
                                               Dialog.Close()
                                           End Sub)
             Main.mnuCategory_Add.PerformClick()
 
+            ' Disposed once closed, so that no finalizer lays out the main window later.
+            Assert.True(Shown.IsDisposed)
             Assert.Contains("Blogs", Main.lstCategories.Items.Cast(Of String)())
             Assert.Equal("Categories: 5", Main.sbCategories.Text)
         End Using
