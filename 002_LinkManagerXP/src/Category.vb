@@ -134,6 +134,7 @@ Module Category
 
     End Sub
     Public Sub DeleteRecord(ByVal RecordIndex As Double)
+        Counter.DeleteRecord += 1
         If RecordIndex <> CAT_DIAG.UBound Then
             'rearrange data from RecordIndex to CAT_DIAG.UBound
             For INDX As Double = RecordIndex To CAT_DIAG.UBound - 1

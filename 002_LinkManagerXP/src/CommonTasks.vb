@@ -223,11 +223,11 @@ Public Function DaysApart(ByVal OldDate As String, ByVal PresentDate As String) 
                             FirstMonthWasCalculated = False
                         End If
 
-                    Case 2 '28 days
+                    Case 2 '28 days, 29 in a leap year
                         If FirstMonthWasCalculated = False Then
-                            Result += 28
+                            Result += Date.DaysInMonth(X, 2)
                         Else
-                            Result = (28 - OldDate_Day)
+                            Result = (Date.DaysInMonth(X, 2) - OldDate_Day)
                             FirstMonthWasCalculated = False
                         End If
 
@@ -591,8 +591,8 @@ Counter.RandomNumber = Counter.RandomNumber + 1
 ' Reseeds from the system timer on every call.
 Randomize()
 ' Rnd returns values from 0 up to but not including 1, so the result runs from MinimumNo up to
-' MinimumNo + MaximumNo - 1; for example (1, 6) gives 1 to 6.
-Return Int((MaximumNo * Rnd()) + MinimumNo)
+' MaximumNo; for example (1, 6) gives 1 to 6 and (5, 10) gives 5 to 10.
+Return Int(((MaximumNo - MinimumNo + 1) * Rnd()) + MinimumNo)
 
 End Function
 

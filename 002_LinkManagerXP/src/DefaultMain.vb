@@ -244,11 +244,13 @@ Module DefaultMain
             MsgBox("User must manually create directory '" + PROGRAM.Flex_Directory + "' in order for the data files to be read correctly! Please open DATAREAD.txt and make correction.", MsgBoxStyle.Critical, "Data Read Error!")
             PROGRAM.Flex_Directory = PROGRAM.Directory
         End If
+        ' File names are appended to this path, so a path written without a closing separator gets one.
+        If Right(PROGRAM.Flex_Directory, 1) <> "\" And Right(PROGRAM.Flex_Directory, 1) <> "/" Then PROGRAM.Flex_Directory &= IO.Path.DirectorySeparatorChar
 
     End Sub
 
     ''' <summary>
-    ''' File names are appended directly, so Flex_Directory must end with a backslash. Backups
+    ''' File names are appended directly; LoadProgramData makes Flex_Directory end with a separator. Backups
     ''' always go to the default backup directory, whatever the locator file says.
     ''' </summary>
     Public Sub LoadFileLocations()

@@ -89,6 +89,10 @@ Module Globals
     Function CreateShortcut(ByVal Title As String, ByVal URL As String, Optional ByVal Category As String = "")
         Dim ShortcutLocation As String
         ShortcutLocation = Environment.GetFolderPath(Environment.SpecialFolder.Favorites)
+        ' A character that a file name may not hold, a separator among them, becomes "_".
+        For Each C As Char In IO.Path.GetInvalidFileNameChars()
+            Title = Replace(Title, C, "_") : Category = Replace(Category, C, "_")
+        Next
         If String_IsEmpty(Category) = False Then ShortcutLocation &= "\" & Category & "\"
         If FileExists(ShortcutLocation) = False Then Call CreateDirectory(ShortcutLocation)
         Dim sw As IO.StreamWriter = IO.File.CreateText(ShortcutLocation & "\" & Title & ".url")

@@ -102,7 +102,7 @@ Module Link
                     Case 12
                         .Login = RF(INDX)
                     Case 13
-                        .Password = RF(INDX)
+                        .Password = UnprotectPassword(RF(INDX))
                     Case 14
                         .Filler_2 = RF(INDX)
                     Case 15
@@ -148,7 +148,7 @@ Module Link
             LNK_DIAG.Buffer &= LNKD(IDX).MonthCountAvg & "|"
             LNK_DIAG.Buffer &= LNKD(IDX).MonthCounter & "|"
             LNK_DIAG.Buffer &= LNKD(IDX).Login & "|"
-            LNK_DIAG.Buffer &= LNKD(IDX).Password & "|"
+            LNK_DIAG.Buffer &= ProtectPassword(LNKD(IDX).Password) & "|"
             LNK_DIAG.Buffer &= LNKD(IDX).Filler_2 & "|"
             LNK_DIAG.Buffer &= LNKD(IDX).MonthMemory & "|"
             LNK_DIAG.Buffer &= LNKD(IDX).Filler_3 & "|"
@@ -185,6 +185,7 @@ Module Link
         LNK_DIAG.UBound = 0
     End Sub
     Public Sub DeleteRecord(ByVal RecordIndex As Double)
+        Counter.DeleteRecord += 1
         If RecordIndex <> LNK_DIAG.UBound Then
             'rearrange data from RecordIndex to LNK_DIAG.UBound
             For INDX As Double = RecordIndex To LNK_DIAG.UBound - 1
@@ -213,6 +214,26 @@ Module Link
         End If
         LNK_DIAG.UBound -= 1
     End Sub
+    ''' <summary>
+    ''' In the data files a password is kept protected for the Windows account (DPAPI), marked "DPAPI:".
+    ''' A shared data folder named in DATAREAD.txt is read by other accounts too, so there it stays plain.
+    ''' </summary>
+    Private Function ProtectPassword(ByVal Password As String) As String
+        If Password = "" Or DefaultMain.PROGRAM.Flex_Directory <> DefaultMain.PROGRAM.Directory Then Return Password
+        Return "DPAPI:" & Convert.ToBase64String(Security.Cryptography.ProtectedData.Protect(Text.Encoding.UTF8.GetBytes(Password), Nothing, Security.Cryptography.DataProtectionScope.CurrentUser))
+    End Function
+    ''' <summary>
+    ''' A password without the mark, as older files hold it, or one protected for another account, is
+    ''' kept as it stands.
+    ''' </summary>
+    Private Function UnprotectPassword(ByVal Stored As String) As String
+        If Left(Stored, 6) <> "DPAPI:" Then Return Stored
+        Try
+            Return Text.Encoding.UTF8.GetString(Security.Cryptography.ProtectedData.Unprotect(Convert.FromBase64String(Mid(Stored, 7)), Nothing, Security.Cryptography.DataProtectionScope.CurrentUser))
+        Catch ex As Security.Cryptography.CryptographicException
+            Return Stored
+        End Try
+    End Function
     Public Function WriteCounters() As String
         Counter.Buffer = rsvNL()
         Counter.Buffer &= "===============================" & rsvNL()

@@ -327,9 +327,9 @@ Public Class frmMain
             For ILinkSite = 1 To Link.LNK_DIAG.UBound
                 If Link.LNKD(ILinkSite).Name = msfLinks.get_TextMatrix(msfLinks.RowSel, CInt(Column.SiteName)) Then
 
-                    ' With PasswordPopup False the credentials open in a dialog; with it True they
+                    ' With PasswordPopup True the credentials open in a dialog; with it False they
                     ' are shown in the inline text boxes.
-                    If Globals.PasswordPopup = False Then
+                    If Globals.PasswordPopup = True Then
                         Globals.LinkID = Link.LNKD(ILinkSite).LinkID
                         Dim LoginPassword As frmSite_LoginPassword
                         LoginPassword = New frmSite_LoginPassword
@@ -493,7 +493,8 @@ Public Class frmMain
         Dim ICategoryCount As Integer, ISiteCount As Double
         Dim Folder As String, SFolders() As String, SFileDirectory() As String
 
-        ' On Error Resume Next lets any failed delete or shortcut write pass silently.
+        ' On Error Resume Next lets a failed delete or shortcut write pass; the last failure is
+        ' reported once the upload has run.
         On Error Resume Next ' Recover Error
 
         ' Empty Favorites Folder
@@ -522,6 +523,7 @@ Public Class frmMain
 
         Next ICategoryCount
 
+        If Err.Number <> 0 Then MsgBox("Not every favorite could be written!" & CommonTasks.rsvNL(2) & Err.Description, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Upload")
     End Sub
 
     Private Sub mnuDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDownload.Click
@@ -562,8 +564,8 @@ Public Class frmMain
             If Category.CATD(ICount).Name = "General" Then ItsGeneral = True : Category.CAT_DIAG.Index = ICount : Exit For
         Next
         If ItsGeneral = False Then
-            Category.CAT_DIAG.UBound = 1
-            Category.CAT_DIAG.Index = 1
+            Category.CAT_DIAG.UBound += 1
+            Category.CAT_DIAG.Index = Category.CAT_DIAG.UBound
             Category.CATD(Category.CAT_DIAG.Index).CategoryID = Globals.AssignCategoryID()
             Category.CATD(Category.CAT_DIAG.Index).Name = "General"
         End If
@@ -583,7 +585,7 @@ Public Class frmMain
                 Next
 
                 ' Load Hyperlink URL from link file
-                BDetected = False
+                BHeaderFound = False : BDetected = False
                 SCurrentFile = CStr(CommonTasks.Read_DataTextFile(SFile))
                 SLinkURL = ""
                 ' The shortcut body is scanned one character at a time. Once the
@@ -763,7 +765,7 @@ Public Class frmMain
 
 
         SaveFileDialog.FileName = CStr(GetSetting("Jalveto", "Link_Manager", "SaveFileLocation", ""))
-        SaveFileDialog.ShowDialog()
+        If SaveFileDialog.ShowDialog() = DialogResult.Cancel Then Exit Sub
         If CommonTasks.String_IsEmpty(SaveFileDialog.FileName) = True Then Exit Sub
         CommonTasks.Save_DataTextFile(SaveFileDialog.FileName, SLinkName)
         SaveSetting("Jalveto", "Link_Manager", "SaveFileLocation", SaveFileDialog.FileName)
@@ -788,7 +790,7 @@ Public Class frmMain
         Dim DataHolder() As String
 
         OpenFileDialog.FileName = CStr(GetSetting("Jalveto", "Link_Manager", "SaveFileLocation", ""))
-        OpenFileDialog.ShowDialog()
+        If OpenFileDialog.ShowDialog() = DialogResult.Cancel Then Exit Sub
 
         If CommonTasks.String_IsEmpty(OpenFileDialog.FileName) = True Then Exit Sub
 

@@ -61,11 +61,16 @@ Public Class JobTests
     <Fact>
     Public Sub Exit_SavesDataReportSettingsAndBackup()
         StartFresh(LoadIt:=False)
-        WhenShown(Of frmMain)(Sub(Main) Main.Close())
+        WhenShown(Of frmMain)(Sub(Main)
+                                  Link.LNKD(3).Password = "secret"
+                                  Main.Close()
+                              End Sub)
 
         DefaultMain.Main()
 
         Assert.Contains("|Google|http://www.google.com|", ReadText(Link.LNK_DIAG.File_01))
+        ' The password is kept protected in the data file and its backup, and reads back.
+        Assert.DoesNotContain("secret", ReadText(Link.LNK_DIAG.File_01))
         Assert.Equal(ReadText(Link.LNK_DIAG.File_01), ReadText(Link.LNK_DIAG.FileBackup))
         Assert.Equal(ReadText(Category.CAT_DIAG.File_01), ReadText(Category.CAT_DIAG.FileBackup))
         Dim Report As String = ReadText(PROGRAM.File_ProcedureCounter)
@@ -73,6 +78,8 @@ Public Class JobTests
         Assert.Contains("Counter from Link Module", Report)
         Assert.Equal("1", GetSetting("Jalveto", "Link_Manager", "Counter", ""))
         Assert.NotEqual("", GetSetting("Jalveto", "Link_Manager", "DATADISPLAY_msfLinks_Links_ColWidth_1", ""))
+        Link.LoadData(False)
+        Assert.Equal("secret", Link.LNKD(3).Password)
     End Sub
 
     <Fact>
@@ -145,12 +152,14 @@ Public Class JobTests
                                                     Dialog.Close()
                                                 End Sub)
             ClickCell(Main, Main.msfLinks, "Yahoo", 3)
-            Assert.Equal("me/secret", Shown)
-
-            Main.mnuSites_Popup.PerformClick()
-            ClickCell(Main, Main.msfLinks, "Yahoo", 3)
             Assert.True(Main.txtUsername.Visible)
             Assert.Equal("secret", Main.txtPassword.Text)
+
+            ' Sites > Popup on: the credentials open in their dialog instead.
+            Main.mnuSites_Popup.PerformClick()
+            ClickCell(Main, Main.msfLinks, "Yahoo", 3)
+            Assert.Equal("me/secret", Shown)
+            Assert.False(Main.txtUsername.Visible)
         End Using
     End Sub
 
@@ -343,6 +352,15 @@ Public Class JobTests
         Assert.StartsWith(Category.CATD(1).CategoryID & "|General|", Saved)
         Assert.Contains("|+=+=+=+=+=|" & Link.LNKD(1).LinkID & "|Dictionary|http://www.dictionary.com|", Saved)
         Assert.EndsWith("|MSNBC|http://www.msnbc.com|" & Category.CATD(4).CategoryID & "|" & Link.LNKD(11).FileCreateTime & "||0|0|0|1|||" & Link_Manager_XP.Globals.YearMonth() & "|.", Saved)
+
+        ' Cancel writes nothing, though a location is remembered.
+        File.Delete(Target)
+        Using Main As frmMain = OpenMain()
+            Answer("Cancel")
+            Answer("OK")
+            Main.mnuFile_Save.PerformClick()
+        End Using
+        Assert.False(File.Exists(Target))
     End Sub
 
     <Fact>
@@ -365,6 +383,16 @@ Public Class JobTests
             Assert.Equal("70|Wiki|http://www.wikipedia.org|7|12|4|3.5|2|me|pw", String.Join("|", .LinkID, .Name, .URL, .CategoryID, .TotalCount, .MonthCount, .MonthCountAvg, .MonthCounter, .Login, .Password))
         End With
         Assert.Contains("|Wiki|", ReadText(Link.LNK_DIAG.File_01))
+
+        ' Cancel reads nothing, though a location is remembered.
+        File.WriteAllText(Source, "8|Home|1/2/2005")
+        Using Main As frmMain = OpenMain()
+            Answer("Cancel")
+            Answer("No")
+            Answer("No")
+            Main.mnuFile_Load.PerformClick()
+        End Using
+        Assert.Equal(1, CInt(Category.CAT_DIAG.UBound))
     End Sub
 
     <Fact>
@@ -381,6 +409,34 @@ Public Class JobTests
         DefaultMain.LoadData()
         Assert.Equal(4, CInt(Category.CAT_DIAG.UBound))
         Assert.Equal(11, CInt(Link.LNK_DIAG.UBound))
+    End Sub
+
+    <Fact>
+    Public Sub FavoritesUpload_TellsWhenAShortcutCouldNotBeWritten()
+        StartFresh()
+        Dim Title As String = ""
+        Using Main As frmMain = OpenMain()
+            ' Under Mono the Favorites folder is "", so the General links, which go to its root, fail.
+            WhenShown(Of Form)(Sub(Box)
+                                   Title = Box.Text
+                                   Click(Box, "OK")
+                               End Sub)
+            Main.mnuUpload.PerformClick()
+        End Using
+        Assert.Equal("Upload", Title)
+    End Sub
+
+    <Fact>
+    Public Sub FavoritesDownload_KeepsTheCategoriesAndAddsGeneral()
+        StartFresh()
+        Category.CATD(1).Name = "Home"
+        Using Main As frmMain = OpenMain()
+            Answer("No")
+            Main.mnuDownload.PerformClick()
+
+            Assert.Equal("<ALL>,Home,Search,Music,News,General", String.Join(",", Main.lstCategories.Items.Cast(Of String)()))
+        End Using
+        Assert.Contains("|General|", ReadText(Category.CAT_DIAG.File_01))
     End Sub
 
     <Fact>

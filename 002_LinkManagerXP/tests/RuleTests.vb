@@ -10,6 +10,8 @@ Public Class RuleTests
     <InlineData("3/10/2005 10:15:00", "3/15/2005", 5)>
     <InlineData("12/31/2004", "1/1/2005", 1)>
     <InlineData("4/30/2005", "6/1/2005", 32)>
+    <InlineData("1/31/2024", "3/1/2024", 30)>
+    <InlineData("2/29/2024", "3/1/2024", 1)>
     <InlineData("", "2/3/2005", -1)>
     <InlineData("2/3", "2/3/2005", -1)>
     <InlineData("2/3/2006", "2/3/2005", -1)>
@@ -118,6 +120,9 @@ Public Class RuleTests
             Assert.InRange(CDbl(Link_Manager_XP.Globals.AssignCategoryID()), Taken + 1, 999999)
             Assert.InRange(CDbl(Link_Manager_XP.Globals.AssignLinkID()), Taken + 1, 999999)
         Next
+        For Draw As Integer = 1 To 200
+            Assert.InRange(CommonTasks.RandomNumber(5, 10), 5, 10)
+        Next
     End Sub
 
     <Theory>
@@ -223,6 +228,10 @@ Public Class RuleTests
         Directory.CreateDirectory(Chosen)
         DefaultMain.LoadProgramData()
         File.WriteAllText(PROGRAM.Flex_DirectoryLoc, "<DIRECTORY>" & Chosen & "</DIRECTORY> notes <DIRECTORY>/elsewhere/</DIRECTORY>")
+        DefaultMain.LoadProgramData()
+        Assert.Equal(Chosen, PROGRAM.Flex_Directory)
+        ' A path written without its closing separator gets one.
+        File.WriteAllText(PROGRAM.Flex_DirectoryLoc, "<DIRECTORY>" & Path.Combine(Folder, "chosen") & "</DIRECTORY>")
         DefaultMain.LoadProgramData()
         Assert.Equal(Chosen, PROGRAM.Flex_Directory)
 
