@@ -527,7 +527,8 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDownload.Click
-        Dim SFolders() As String, SFolder As String, SCategoryFolder As String
+        ' Empty unless read, so a Favorites folder that cannot be read adds no category without a name.
+        Dim SFolders() As String = {}, SFolder As String, SCategoryFolder As String
         Dim SFileEntries() As String, SFile As String
         Dim Folder As String
         Dim SLinkName As String, SLinkURL As String, SCurrentFile As String

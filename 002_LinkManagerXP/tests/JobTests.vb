@@ -436,6 +436,7 @@ Public Class JobTests
 
             Assert.Equal("<ALL>,Home,Search,Music,News,General", String.Join(",", Main.lstCategories.Items.Cast(Of String)()))
         End Using
+        Assert.Equal(5, CInt(Category.CAT_DIAG.UBound))
         Assert.Contains("|General|", ReadText(Category.CAT_DIAG.File_01))
     End Sub
 
