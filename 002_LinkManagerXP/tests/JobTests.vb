@@ -357,7 +357,7 @@ Public Class JobTests
         File.Delete(Target)
         Using Main As frmMain = OpenMain()
             Answer("Cancel")
-            Answer("OK")
+            Answer("OK") ' asked only by a save that goes on after Cancel
             Main.mnuFile_Save.PerformClick()
         End Using
         Assert.False(File.Exists(Target))
@@ -388,7 +388,7 @@ Public Class JobTests
         File.WriteAllText(Source, "8|Home|1/2/2005")
         Using Main As frmMain = OpenMain()
             Answer("Cancel")
-            Answer("No")
+            Answer("No") ' these two are asked only by a load that goes on after Cancel
             Answer("No")
             Main.mnuFile_Load.PerformClick()
         End Using
