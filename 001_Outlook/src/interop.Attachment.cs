@@ -38,7 +38,7 @@ namespace Outlook
         /// the type library.
         /// </summary>
         [DispId(0xf100)]
-        object MAPIOBJECT { [MethodImpl(MethodImplOptions.InternalCall), DispId(0xf100), TypeLibFunc((short) 0x40)] [return: MarshalAs(UnmanagedType.IUnknown)] get; }
+        object MAPIOBJECT { [MethodImpl(MethodImplOptions.InternalCall), DispId(0xf100), TypeLibFunc(TypeLibFuncFlags.FHidden)] [return: MarshalAs(UnmanagedType.IUnknown)] get; }
         [DispId(0x3708)]
         string PathName { [DispId(0x3708), MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
         /// <summary>
