@@ -20,37 +20,22 @@ Public Class frmCategory_Add
 #End Region
 
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
-        'Dim this variable as boolean
-        Dim sListBox_Element As Boolean
         Dim lngLoopCounter As Integer
 
-        sListBox_Element = True
         'Verify that the value is not already in listbox
         For lngLoopCounter = 1 To CAT_DIAG.UBound
             ' The trimmed text is compared, so "  News " matches an existing "News".
             If Trim(txtAdd.Text) = CATD(lngLoopCounter).Name Then
-                '=========================
-                '== Then Statement Begin - ( Line 13 )
-                '=========================
                 MsgBox("Category already exists. Please enter another one.", MsgBoxStyle.OKOnly Or MsgBoxStyle.Critical, "Add Error!")
                 CommonTasks.Textbox_HighlightText(txtAdd)
                 Exit Sub
-                '=========================
-                'End If Statement 13
-                '=========================
             End If
         Next lngLoopCounter
 
         'Verify that the value is not empty
-        If CommonTasks.String_IsEmpty(txtAdd.Text) = sListBox_Element Then
-            '=========================
-            '== Then Statement Begin - ( Line 11 )
-            '=========================
+        If CommonTasks.String_IsEmpty(txtAdd.Text) = True Then
             CommonTasks.Textbox_HighlightText(txtAdd)
             Exit Sub
-            '=========================
-            'End If Statement 11
-            '=========================
         End If
         ' The new entry takes the index after the last one, so CATD must already reach that index.
         CAT_DIAG.UBound = CAT_DIAG.UBound + 1

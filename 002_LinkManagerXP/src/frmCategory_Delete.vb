@@ -19,48 +19,26 @@ Public Class frmCategory_Delete
 #End Region
 
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
-        Dim lngCategory_ID As String
+        Dim sCategory_ID As String
         Dim lngLoopCounter As Double
         Dim nCategoryLink_Count As Integer
         Dim sCategoryLinks As String
-        Dim sDeleteConfirmation As String
         Dim nCategoryArray_Element As Integer
-        Dim sListArray_Element As Boolean
 
         ' The click stops when String_IsEmpty reports the selected item as empty.
-        sListArray_Element = True
-
         'Verify that the value is not empty
-        If CommonTasks.String_IsEmpty(CStr(lstCategories.SelectedItem)) = sListArray_Element Then
-            '=========================
-            '== Then Statement Begin - ( Line 10 )
-            '=========================
+        If CommonTasks.String_IsEmpty(CStr(lstCategories.SelectedItem)) = True Then
             Exit Sub
-            '=========================
-            'End If Statement 10
-            '=========================
         End If
 
         ' CATD(1) is the default category and is matched by name. Names are unique because the add
         ' dialog refuses duplicates.
         If lstCategories.SelectedItem = CATD(1).Name Then
-            '=========================
-            '== Then Statement Begin - ( Line 9 )
-            '=========================
             Exit Sub
-            '=========================
-            'End If Statement 9
-            '=========================
         End If
-        lngCategory_ID = AssignNumberToCategoryID(CStr(lstCategories.SelectedItem))
+        sCategory_ID = AssignNumberToCategoryID(CStr(lstCategories.SelectedItem))
         For lngLoopCounter = 1 To LNK_DIAG.UBound
-            '=========================
-            '== For Statement Begin - ( Line 22 )
-            '=========================
-            If LNKD(lngLoopCounter).CategoryID = lngCategory_ID Then
-                '=========================
-                '== Then Statement Begin - ( Line 23 )
-                '=========================
+            If LNKD(lngLoopCounter).CategoryID = sCategory_ID Then
                 'check to see if any links have the deleted category
                 'if no links exist then don't do the following
                 nCategoryLink_Count = (nCategoryLink_Count + 1)
@@ -71,52 +49,21 @@ Public Class frmCategory_Delete
                 Else
                     sCategoryLinks = sCategoryLinks & CommonTasks.rsvNL(1) & CommonTasks.rsvTab(1) & LNKD(lngLoopCounter).URL
                 End If
-                '=========================
-                'End If Statement 23
-                '=========================
             End If
-            '=========================
-            'Next Statement 22
-            '=========================
         Next lngLoopCounter
         ' A category with no links is deleted without asking.
         If nCategoryLink_Count > 0 Then
-            '=========================
-            '== Then Statement Begin - ( Line 11 )
-            '=========================
-            sDeleteConfirmation = CStr(MsgBox("There are " & nCategoryLink_Count & " link(s) associated with this category." & CommonTasks.rsvNL(1) & "If you delete this category you will delete:" & CommonTasks.rsvNL(1) & sCategoryLinks & CommonTasks.rsvNL(2) & "Are you sure you would like to delete?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Delete Category"))
             'check to see if category selected has has any links associated with it prior to deleting category
-            If sDeleteConfirmation = vbNo Then
-                '=========================
-                '== Then Statement Begin - ( Line 12 )
-                '=========================
+            If MsgBox("There are " & nCategoryLink_Count & " link(s) associated with this category." & CommonTasks.rsvNL(1) & "If you delete this category you will delete:" & CommonTasks.rsvNL(1) & sCategoryLinks & CommonTasks.rsvNL(2) & "Are you sure you would like to delete?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Delete Category") = vbNo Then
                 Exit Sub
-                '=========================
-                'End If Statement 12
-                '=========================
             End If
-            '=========================
-            'End If Statement 11
-            '=========================
         End If
         ' Leaves nCategoryArray_Element at the index whose ID matches the selection.
         For nCategoryArray_Element = 1 To CInt(CAT_DIAG.UBound)
-            '=========================
-            '== For Statement Begin - ( Line 3 )
-            '=========================
             'find the element number of category selected for deletion
-            If CATD(nCategoryArray_Element).CategoryID = lngCategory_ID Then
-                '=========================
-                '== Exit For - ( Line 5 )
-                '=========================
+            If CATD(nCategoryArray_Element).CategoryID = sCategory_ID Then
                 Exit For
-                '=========================
-                'Exit For Statement 5
-                '=========================
             End If
-            '=========================
-            'Next Statement 3
-            '=========================
         Next nCategoryArray_Element
         ' The category goes first, and its links are then found by the saved ID rather than by the
         ' category entry.
@@ -126,23 +73,11 @@ Public Class frmCategory_Delete
         ' full pass finds no match.
         Do
             For lngLoopCounter = 1 To LNK_DIAG.UBound
-                '=========================
-                '== For Statement Begin - ( Line 2 )
-                '=========================
                 'Delete all links containing category deleted
-                If LNKD(lngLoopCounter).CategoryID = lngCategory_ID Then
-                    '=========================
-                    '== Then Statement Begin - ( Line 5 )
-                    '=========================
+                If LNKD(lngLoopCounter).CategoryID = sCategory_ID Then
                     Call Link.DeleteRecord(lngLoopCounter)
                     Continue Do
-                    '=========================
-                    'End If Statement 5
-                    '=========================
                 End If
-                '=========================
-                'Next Statement 2
-                '=========================
             Next lngLoopCounter
             Exit Do
         Loop
