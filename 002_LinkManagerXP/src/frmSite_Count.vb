@@ -149,24 +149,24 @@ Public Class frmSite_Count
         ' Keeps only the fixed header row before the sites are appended.
         msfLinks.Rows = 1   'Sets the number of Rows = 1
 
-        msfLinks.TextMatrix(0, 1) = "Name"
+        msfLinks.TextMatrix(0, Column.SiteName) = "Name"
 
         For i As Integer = 1 To Link.LNK_DIAG.UBound
 
             msfLinks.Rows += 1
-            msfLinks.TextMatrix(msfLinks.Rows - 1, 1) = Link.LNKD(i).Name
+            msfLinks.TextMatrix(msfLinks.Rows - 1, Column.SiteName) = Link.LNKD(i).Name
 
             Select Case CommandBoxSel
                 '~~~~~~ TOTAL COUNT ~~~~~~
                 Case CommandBox.cmdTotalCount
-                    msfLinks.TextMatrix(msfLinks.Rows - 1, 2) = Link.LNKD(i).TotalCount
+                    msfLinks.TextMatrix(msfLinks.Rows - 1, Column.Stat) = Link.LNKD(i).TotalCount
                     '~~~~~~ MONTH COUNT ~~~~~~
                 Case CommandBox.cmdMonthCount
-                    msfLinks.TextMatrix(msfLinks.Rows - 1, 2) = Link.LNKD(i).MonthCount
+                    msfLinks.TextMatrix(msfLinks.Rows - 1, Column.Stat) = Link.LNKD(i).MonthCount
                     '~~~~~~ MONTH COUNT AVERAGE ~~~~~~
                 Case CommandBox.cmdMonthAvg
                     ' Shown with two decimals, for example 3.456 becomes "3.46".
-                    msfLinks.TextMatrix(msfLinks.Rows - 1, 2) = Format$(CDbl(Link.LNKD(i).MonthCountAvg), "0.00")
+                    msfLinks.TextMatrix(msfLinks.Rows - 1, Column.Stat) = Format$(CDbl(Link.LNKD(i).MonthCountAvg), "0.00")
                     '~~~~~~ LAST VISIT ~~~~~~
                 Case CommandBox.cmdLastVisit
 
@@ -181,9 +181,9 @@ Public Class frmSite_Count
                     ElseIf intDaysAgo = -1 And msfLinks.Rows > 2 Then
                         msfLinks.RemoveItem(msfLinks.Rows - 1)
                     ElseIf intDaysAgo = 0 Then
-                        msfLinks.TextMatrix(msfLinks.Rows - 1, 2) = "Today"
+                        msfLinks.TextMatrix(msfLinks.Rows - 1, Column.Stat) = "Today"
                     Else
-                        msfLinks.TextMatrix(msfLinks.Rows - 1, 2) = CStr(intDaysAgo)
+                        msfLinks.TextMatrix(msfLinks.Rows - 1, Column.Stat) = CStr(intDaysAgo)
                     End If
 
             End Select
@@ -230,17 +230,14 @@ Public Class frmSite_Count
 
         Dim intDaysAgo As Integer
         Dim strLastVisit As String
-        Dim k As Integer
-        Dim y As Integer
+        Dim intCategory As Integer
         Dim strToolTip As String
 
         For i As Integer = 1 To Link.LNK_DIAG.UBound
             ' Sites are matched by name, so with duplicate names the first match is shown.
             If Link.LNKD(i).Name = msfLinks.TextMatrix(msfLinks.RowSel, Column.SiteName) Then
 
-                k = i
-
-                intDaysAgo = CommonTasks.DaysApart(Link.LNKD(k).LastVisit, CommonTasks.SystemDate())
+                intDaysAgo = CommonTasks.DaysApart(Link.LNKD(i).LastVisit, CommonTasks.SystemDate())
 
                 Select Case intDaysAgo
                     Case -1 : strLastVisit = "Last Visit: Never"
@@ -248,23 +245,23 @@ Public Class frmSite_Count
                     Case 1 : strLastVisit = "Last Visit: 1 day ago"
                     Case 2 To 30 : strLastVisit = "Last Visit: " & intDaysAgo & " days ago"
                     ' Past 30 days the stored last-visit date is appended.
-                    Case Else : strLastVisit = "Last Visit: " & intDaysAgo & " days ago (" & Link.LNKD(k).LastVisit & ")"
+                    Case Else : strLastVisit = "Last Visit: " & intDaysAgo & " days ago (" & Link.LNKD(i).LastVisit & ")"
                 End Select
 
-                ' Exit For leaves y on the matching category index.
-                For y = 1 To Category.CAT_DIAG.UBound
-                    If Category.CATD(y).CategoryID = Link.LNKD(k).CategoryID Then
+                ' Exit For leaves intCategory on the matching category index.
+                For intCategory = 1 To Category.CAT_DIAG.UBound
+                    If Category.CATD(intCategory).CategoryID = Link.LNKD(i).CategoryID Then
                         Exit For
                     End If
                 Next
 
-                strToolTip = "SiteName: " & Link.LNKD(k).Name & _
-                                CommonTasks.rsvNL(1) & "Category: " & Category.CATD(y).Name & _
-                                CommonTasks.rsvNL(1) & "URL: " & Link.LNKD(k).URL & _
+                strToolTip = "SiteName: " & Link.LNKD(i).Name & _
+                                CommonTasks.rsvNL(1) & "Category: " & Category.CATD(intCategory).Name & _
+                                CommonTasks.rsvNL(1) & "URL: " & Link.LNKD(i).URL & _
                                 CommonTasks.rsvNL(1) & strLastVisit & _
-                                CommonTasks.rsvNL(1) & "Total Count: " & Link.LNKD(k).TotalCount & _
-                                CommonTasks.rsvNL(1) & "Month Count: " & Link.LNKD(k).MonthCount & _
-                                CommonTasks.rsvNL(1) & "Month Average: " & Format$(CDbl(Link.LNKD(k).MonthCountAvg), "0.00")
+                                CommonTasks.rsvNL(1) & "Total Count: " & Link.LNKD(i).TotalCount & _
+                                CommonTasks.rsvNL(1) & "Month Count: " & Link.LNKD(i).MonthCount & _
+                                CommonTasks.rsvNL(1) & "Month Average: " & Format$(CDbl(Link.LNKD(i).MonthCountAvg), "0.00")
 
                 ToolTip.SetToolTip(msfLinks, strToolTip)
 
