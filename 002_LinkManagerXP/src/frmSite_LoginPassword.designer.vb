@@ -22,7 +22,7 @@ Partial Class frmSite_LoginPassword
         Me.Label5 = New System.Windows.Forms.Label
         Me.txtLogin = New System.Windows.Forms.TextBox
         Me.Label4 = New System.Windows.Forms.Label
-        Me.txtOK = New System.Windows.Forms.Button
+        Me.cmdOK = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
         'txtPassword
@@ -63,20 +63,20 @@ Partial Class frmSite_LoginPassword
         Me.Label4.TabIndex = 26
         Me.Label4.Text = "Login"
         '
-        'txtOK
+        'cmdOK
         '
-        Me.txtOK.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.txtOK.Location = New System.Drawing.Point(152, 104)
-        Me.txtOK.Name = "txtOK"
-        Me.txtOK.Size = New System.Drawing.Size(104, 23)
-        Me.txtOK.TabIndex = 30
-        Me.txtOK.Text = "OK"
+        Me.cmdOK.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cmdOK.Location = New System.Drawing.Point(152, 104)
+        Me.cmdOK.Name = "cmdOK"
+        Me.cmdOK.Size = New System.Drawing.Size(104, 23)
+        Me.cmdOK.TabIndex = 30
+        Me.cmdOK.Text = "OK"
         '
         'frmSite_LoginPassword
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(400, 134)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.txtOK, Me.txtPassword, Me.Label5, Me.txtLogin, Me.Label4})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.cmdOK, Me.txtPassword, Me.Label5, Me.txtLogin, Me.Label4})
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -89,6 +89,6 @@ Partial Class frmSite_LoginPassword
     Friend WithEvents txtLogin As System.Windows.Forms.TextBox
     Friend WithEvents txtPassword As System.Windows.Forms.TextBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
-    Friend WithEvents txtOK As System.Windows.Forms.Button
+    Friend WithEvents cmdOK As System.Windows.Forms.Button
     Friend WithEvents Label4 As System.Windows.Forms.Label
 End Class

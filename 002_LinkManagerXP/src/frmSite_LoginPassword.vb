@@ -13,7 +13,7 @@ Public Class frmSite_LoginPassword
 
 #End Region
 
-    Private Sub txtOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtOK.Click
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Me.Close()
     End Sub
 
