@@ -41,15 +41,15 @@ Module DefaultMain
         LoadProgramData()
         LoadFileLocations()
 
-        Dim x As New frmSplash
-        Dim y As frmMain
+        Dim Splash As New frmSplash
+        Dim MainWindow As frmMain
 
-        x.ShowDialog()
-        x.Dispose()
+        Splash.ShowDialog()
+        Splash.Dispose()
         LoadData()
-        y = New frmMain
-        y.ShowDialog()
-        y.Dispose()
+        MainWindow = New frmMain
+        MainWindow.ShowDialog()
+        MainWindow.Dispose()
         ' These run only after the main form closes, so the counter report, the registry settings
         ' and the backup all reflect the finished session.
         WriteProcedureCounters()
@@ -150,8 +150,6 @@ Module DefaultMain
     ''' </summary>
     Public Sub LoadProgramData()
 
-        Const _true As Boolean = True
-
         Dim OSUserName As String = OSLoginUserName()
         Dim LoadText As Boolean
         Dim LastBang As Boolean
@@ -230,10 +228,10 @@ Module DefaultMain
                 LoadText = False
                 LastBang = True
             End If
-            If LoadText = _true Then
+            If LoadText = True Then
                 PROGRAM.Flex_Directory = PROGRAM.Flex_Directory + Mid(DataText, i, 1)
             End If
-            If LastBang = _true Then
+            If LastBang = True Then
                 Exit For
             End If
         Next i
@@ -268,13 +266,11 @@ Module DefaultMain
     ''' </summary>
     Public Sub BackupData()
 
-        Const [True] As Boolean = True
-
-        If FileExists(CAT_DIAG.File_01) = [True] Then
+        If FileExists(CAT_DIAG.File_01) = True Then
             CommonTasks.FileCopy(CAT_DIAG.File_01, CAT_DIAG.FileBackup)
         End If
 
-        If FileExists(LNK_DIAG.File_01) = [True] Then
+        If FileExists(LNK_DIAG.File_01) = True Then
             CommonTasks.FileCopy(LNK_DIAG.File_01, LNK_DIAG.FileBackup)
         End If
 

@@ -32,14 +32,11 @@ Public Class frmConnecting
 
     Private Sub tmrLoad_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrLoad.Tick
 
-        Const True_ As Boolean = True
-        Const False_ As Boolean = False
-
         ' Disabled first so the link opens only once.
-        Me.tmrLoad.Enabled = False_
+        Me.tmrLoad.Enabled = False
         OpenBrowser(Me.lblURL.Text)
         ' tmrUnload keeps the Timer default of 100 ms.
-        Me.tmrUnload.Enabled = True_
+        Me.tmrUnload.Enabled = True
 
     End Sub
 
