@@ -42,9 +42,9 @@ Public Class frmMain
         ' FlipMode is stored as a string ("1" or "2"), so it is converted before comparing it with
         ' the enum.
         If CDbl(Globals.FlipMode) = Flip.Standard Then
-            Globals.FlipMode = CStr(CInt(Flip.Nonstandard))
+            Globals.FlipMode = CStr(Flip.Nonstandard)
         Else
-            Globals.FlipMode = CStr(CInt(Flip.Standard))
+            Globals.FlipMode = CStr(Flip.Standard)
         End If
         SaveSetting("Jalveto", "Link_Manager", "FlipMode", Globals.FlipMode)
 
@@ -58,7 +58,7 @@ Public Class frmMain
     End Sub
 
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim ISiteTotal As Double
+        Dim ICategoryCount As Double
         Dim ITotalDays As Integer
 
         '---------------------------------------------------
@@ -86,7 +86,7 @@ Public Class frmMain
 
         '-------------------------------------
         ' Column Names
-        msfLinks.set_TextMatrix(0, CInt(Column.SiteName), "Name")
+        msfLinks.set_TextMatrix(0, Column.SiteName, "Name")
 
         '-------------------------------------
         ' Status Bar
@@ -94,8 +94,8 @@ Public Class frmMain
 
         ' Starts at 0 to include the "<ALL>" entry; the status bar count uses UBound, which leaves
         ' it out.
-        For ISiteTotal = 0 To Category.CAT_DIAG.UBound
-            lstCategories.Items.Add(Category.CATD(ISiteTotal).Name)
+        For ICategoryCount = 0 To Category.CAT_DIAG.UBound
+            lstCategories.Items.Add(Category.CATD(ICategoryCount).Name)
         Next
         sbCategories.Text = "Categories: " & CStr(Category.CAT_DIAG.UBound)
 
@@ -109,7 +109,7 @@ Public Class frmMain
 
         '-------------------------------------
         ' Set Flip Mode
-        Globals.FlipMode = GetSetting("Jalveto", "Link_Manager", "FlipMode", CStr(CInt(Flip.Standard)))
+        Globals.FlipMode = GetSetting("Jalveto", "Link_Manager", "FlipMode", CStr(Flip.Standard))
 
         '-------------------------------------
         ' Set Menu Options
@@ -149,7 +149,7 @@ Public Class frmMain
     End Sub
 
     Private Sub lstCategories_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstCategories.SelectedIndexChanged
-        Dim DSiteTotal As Double
+        Dim ILinkSite As Double
         Dim ICat As Double
 
         '---------------------------------------------------------------------------------------------------
@@ -165,7 +165,7 @@ Public Class frmMain
         ' the header row.
         msfLinks.Clear()
         msfLinks.Rows = 1
-        msfLinks.set_TextMatrix(0, CInt(Column.SiteName), "Name")
+        msfLinks.set_TextMatrix(0, Column.SiteName, "Name")
 
         '---------------------------------------------------------------------------------------------------
         ' Load Sites of the selected Category
@@ -176,23 +176,23 @@ Public Class frmMain
         Next ICat
 
         ' Load Each Site of the selected Category
-        For DSiteTotal = 1 To Link.LNK_DIAG.UBound
+        For ILinkSite = 1 To Link.LNK_DIAG.UBound
             ' OrElse matters here. When "<ALL>" is selected the category test is never evaluated,
             ' so the ICat left by the search above is not used; that search starts at 1 and never
             ' matches index 0.
-            If ((lstCategories.SelectedItem = Category.CATD(0).Name) OrElse (Link.LNKD(DSiteTotal).CategoryID = Category.CATD(ICat).CategoryID)) Then
-                With msfLinks : .Rows += 1 : End With
+            If ((lstCategories.SelectedItem = Category.CATD(0).Name) OrElse (Link.LNKD(ILinkSite).CategoryID = Category.CATD(ICat).CategoryID)) Then
+                msfLinks.Rows += 1
 
-                msfLinks.set_TextMatrix(msfLinks.Rows - 1, CInt(Column.SiteName), Link.LNKD(DSiteTotal).Name)
-                msfLinks.set_TextMatrix(msfLinks.Rows - 1, CInt(Column.GotoSite), "<GO>")
+                msfLinks.set_TextMatrix(msfLinks.Rows - 1, Column.SiteName, Link.LNKD(ILinkSite).Name)
+                msfLinks.set_TextMatrix(msfLinks.Rows - 1, Column.GotoSite, "<GO>")
                 ' The "<P>" marker is what msfLinks_ClickEvent checks before showing credentials,
                 ' so only rows with a login or a password react in that column.
-                If CommonTasks.String_IsEmpty(Link.LNKD(DSiteTotal).Login) = False Or CommonTasks.String_IsEmpty(Link.LNKD(DSiteTotal).Password) = False Then _
-                   msfLinks.set_TextMatrix(msfLinks.Rows - 1, CInt(Column.LoginPassword), "<P>")
+                If CommonTasks.String_IsEmpty(Link.LNKD(ILinkSite).Login) = False Or CommonTasks.String_IsEmpty(Link.LNKD(ILinkSite).Password) = False Then _
+                   msfLinks.set_TextMatrix(msfLinks.Rows - 1, Column.LoginPassword, "<P>")
             End If
-        Next DSiteTotal
+        Next ILinkSite
 
-        msfLinks.Col = CInt(Column.SiteName)
+        msfLinks.Col = Column.SiteName
         ' Sort 1 is the FlexGrid generic ascending sort on the current column. Rows end up ordered
         ' by name, not in LNKD order, which is why rows are matched back to links by name.
         msfLinks.Sort = 1
@@ -202,7 +202,7 @@ Public Class frmMain
 
         '-------------------------------------------------------------------------------------------------
         ' Count Sites
-        sbSiteCount.Text = "Site Count: " & CStr(CInt(msfLinks.Rows - 1))
+        sbSiteCount.Text = "Site Count: " & CStr(msfLinks.Rows - 1)
     End Sub
 
     ''' <summary>
@@ -242,7 +242,7 @@ Public Class frmMain
 
                 ' Rows are tied back to links by name only; with duplicate names the lowest index
                 ' wins.
-                If Link.LNKD(ILinkSite).Name = msfLinks.get_TextMatrix(msfLinks.RowSel, CInt(Column.SiteName)) Then
+                If Link.LNKD(ILinkSite).Name = msfLinks.get_TextMatrix(msfLinks.RowSel, Column.SiteName) Then
                     ' Glean Link Index
                     DToolTipLink = ILinkSite
                     '--------------------------------------------------------------------------------------
@@ -293,20 +293,19 @@ Public Class frmMain
 
         ElseIf IColSel = Column.GotoSite Then                                                                      ' Select Hyper Link
             For ILinkSite = 1 To Link.LNK_DIAG.UBound
-                If Link.LNKD(ILinkSite).Name = msfLinks.get_TextMatrix(msfLinks.RowSel, CInt(Column.SiteName)) Then
+                If Link.LNKD(ILinkSite).Name = msfLinks.get_TextMatrix(msfLinks.RowSel, Column.SiteName) Then
                     ' Retrieve URL
                     Globals.URL = Link.LNKD(ILinkSite).URL
                     ' Update Visit Statistics
-                    Dim IOnlineUser As Integer, OpenLink As frmConnecting
-                    IOnlineUser = ILinkSite
-                    Link.LNKD(IOnlineUser).LastVisit = CommonTasks.SystemDate() & " " & CommonTasks.SystemTime()
+                    Dim OpenLink As frmConnecting
+                    Link.LNKD(ILinkSite).LastVisit = CommonTasks.SystemDate() & " " & CommonTasks.SystemTime()
                     ' Counts are kept as strings. A non-numeric value, including an empty one,
                     ' counts as zero, so the first visit stores "1". Example: "4" becomes "5".
-                    If IsNumeric(Link.LNKD(IOnlineUser).TotalCount) = False Then Link.LNKD(IOnlineUser).TotalCount = "1" Else Link.LNKD(IOnlineUser).TotalCount = CStr(CDbl(Link.LNKD(IOnlineUser).TotalCount) + 1)
-                    If IsNumeric(Link.LNKD(IOnlineUser).MonthCount) = False Then Link.LNKD(IOnlineUser).MonthCount = "1" Else Link.LNKD(IOnlineUser).MonthCount = CStr(CDbl(Link.LNKD(IOnlineUser).MonthCount) + 1)
+                    If IsNumeric(Link.LNKD(ILinkSite).TotalCount) = False Then Link.LNKD(ILinkSite).TotalCount = "1" Else Link.LNKD(ILinkSite).TotalCount = CStr(CDbl(Link.LNKD(ILinkSite).TotalCount) + 1)
+                    If IsNumeric(Link.LNKD(ILinkSite).MonthCount) = False Then Link.LNKD(ILinkSite).MonthCount = "1" Else Link.LNKD(ILinkSite).MonthCount = CStr(CDbl(Link.LNKD(ILinkSite).MonthCount) + 1)
 
                     ' Retrieve LinkName
-                    Globals.LinkName = Link.LNKD(IOnlineUser).Name
+                    Globals.LinkName = Link.LNKD(ILinkSite).Name
                     OpenLink = New frmConnecting
                     OpenLink.ShowDialog()
                     OpenLink.Dispose()
@@ -323,9 +322,9 @@ Public Class frmMain
 
                 End If
             Next ILinkSite
-        ElseIf IColSel = Column.LoginPassword And msfLinks.get_TextMatrix(msfLinks.RowSel, CInt(Column.LoginPassword)) = "<P>" Then                            ' Select Password
+        ElseIf IColSel = Column.LoginPassword And msfLinks.get_TextMatrix(msfLinks.RowSel, Column.LoginPassword) = "<P>" Then                            ' Select Password
             For ILinkSite = 1 To Link.LNK_DIAG.UBound
-                If Link.LNKD(ILinkSite).Name = msfLinks.get_TextMatrix(msfLinks.RowSel, CInt(Column.SiteName)) Then
+                If Link.LNKD(ILinkSite).Name = msfLinks.get_TextMatrix(msfLinks.RowSel, Column.SiteName) Then
 
                     ' With PasswordPopup True the credentials open in a dialog; with it False they
                     ' are shown in the inline text boxes.
@@ -352,22 +351,22 @@ Public Class frmMain
 
     Private Sub mnuSites_Edit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSites_Edit.Click, mnuContext_Edit.Click
         Dim IRowSel As Double
-        Dim IRangeRange As Double
-        Dim frmSiteEditConst As frmSite_Edit
+        Dim ILink As Double
+        Dim EditSite As frmSite_Edit
 
         Globals.Category = CStr(lstCategories.SelectedItem)
-        Globals.LinkID = Globals.AssignNumberToLinkID(msfLinks.get_TextMatrix(msfLinks.RowSel, CInt(Column.SiteName)))
-        frmSiteEditConst = New frmSite_Edit
-        frmSiteEditConst.ShowDialog()
-        frmSiteEditConst.Dispose()
+        Globals.LinkID = Globals.AssignNumberToLinkID(msfLinks.get_TextMatrix(msfLinks.RowSel, Column.SiteName))
+        EditSite = New frmSite_Edit
+        EditSite.ShowDialog()
+        EditSite.Dispose()
 
         lstCategories_SelectedIndexChanged(sender, e)
 
         ' The grid was rebuilt and re-sorted, so the edited link is found again by name and LinkID
         ' rather than by its old row.
         For IRowSel = 1 To msfLinks.Rows - 1
-            For IRangeRange = 1 To Link.LNK_DIAG.UBound
-                If msfLinks.get_TextMatrix(CInt(IRowSel), CInt(Column.SiteName)) = Link.LNKD(IRangeRange).Name And Globals.LinkID = Link.LNKD(IRangeRange).LinkID Then
+            For ILink = 1 To Link.LNK_DIAG.UBound
+                If msfLinks.get_TextMatrix(CInt(IRowSel), Column.SiteName) = Link.LNKD(ILink).Name And Globals.LinkID = Link.LNKD(ILink).LinkID Then
                     AssignSelectionColor(CInt(IRowSel))
                     Exit Sub
                 End If
@@ -392,13 +391,13 @@ Public Class frmMain
 
     Private Sub mnuSites_Add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSites_Add.Click, mnuContext_Add.Click
         Dim IRowSel As Double
-        Dim IRangeRange As Double
-        Dim frmSiteAddConst As frmSite_Add
+        Dim ILink As Double
+        Dim AddSite As frmSite_Add
 
         Globals.Category = CStr(lstCategories.SelectedItem)
-        frmSiteAddConst = New frmSite_Add
-        frmSiteAddConst.ShowDialog()
-        frmSiteAddConst.Dispose()
+        AddSite = New frmSite_Add
+        AddSite.ShowDialog()
+        AddSite.Dispose()
 
         ' Reload List of sites
         lstCategories_SelectedIndexChanged(sender, e)
@@ -406,8 +405,8 @@ Public Class frmMain
 
         ' The row to reselect after the reload is taken from Globals.LinkID.
         For IRowSel = 1 To msfLinks.Rows - 1
-            For IRangeRange = 1 To Link.LNK_DIAG.UBound
-                If msfLinks.get_TextMatrix(CInt(IRowSel), CInt(Column.SiteName)) = Link.LNKD(IRangeRange).Name And Globals.LinkID = Link.LNKD(IRangeRange).LinkID Then
+            For ILink = 1 To Link.LNK_DIAG.UBound
+                If msfLinks.get_TextMatrix(CInt(IRowSel), Column.SiteName) = Link.LNKD(ILink).Name And Globals.LinkID = Link.LNKD(ILink).LinkID Then
                     AssignSelectionColor(CInt(IRowSel))
                     Exit Sub
                 End If
@@ -417,14 +416,11 @@ Public Class frmMain
 
     Private Sub mnuSites_Delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSites_Delete.Click, mnuContext_Delete.Click
         Dim ISelectLink As Double
-        Dim SDeleteLink As String
 
         For ISelectLink = 1 To Link.LNK_DIAG.UBound
-            If (msfLinks.get_TextMatrix(msfLinks.RowSel, CInt(Column.SiteName))) = Link.LNKD(ISelectLink).Name Then
-                SDeleteLink = CStr(MsgBox("Are you sure you would to delete " & Link.LNKD(ISelectLink).Name & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Delete Link"))
-                ' MsgBox returns 6 for Yes, and only then is the record deleted and the grid
-                ' rebuilt.
-                If CDbl(SDeleteLink) = 6 Then Link.DeleteRecord(ISelectLink) : lstCategories_SelectedIndexChanged(sender, e)
+            If (msfLinks.get_TextMatrix(msfLinks.RowSel, Column.SiteName)) = Link.LNKD(ISelectLink).Name Then
+                ' Only Yes deletes the record and rebuilds the grid.
+                If MsgBox("Are you sure you would to delete " & Link.LNKD(ISelectLink).Name & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Delete Link") = MsgBoxResult.Yes Then Link.DeleteRecord(ISelectLink) : lstCategories_SelectedIndexChanged(sender, e)
                 sbSiteTotal.Text = "Site Total: " & CStr(Link.LNK_DIAG.UBound)
                 Exit Sub
             End If
@@ -464,22 +460,22 @@ Public Class frmMain
 
     Private Sub mnuSites_Reassign_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSites_Reassign.Click, mnuContext_Reassign.Click
         Dim IRowSel As Double
-        Dim IRangeRange As Double
-        Dim frmSiteReassignConst As frmSite_Reassign
+        Dim ILink As Double
+        Dim ReassignSite As frmSite_Reassign
 
         Globals.Category = CStr(lstCategories.SelectedItem)
-        Globals.LinkID = Globals.AssignNumberToLinkID(msfLinks.get_TextMatrix(msfLinks.RowSel, CInt(Column.SiteName)))
+        Globals.LinkID = Globals.AssignNumberToLinkID(msfLinks.get_TextMatrix(msfLinks.RowSel, Column.SiteName))
 
-        frmSiteReassignConst = New frmSite_Reassign
-        frmSiteReassignConst.ShowDialog()
-        frmSiteReassignConst.Dispose()
+        ReassignSite = New frmSite_Reassign
+        ReassignSite.ShowDialog()
+        ReassignSite.Dispose()
 
         ' Reload List of sites
         lstCategories_SelectedIndexChanged(sender, e)
 
         For IRowSel = 1 To msfLinks.Rows - 1
-            For IRangeRange = 1 To Link.LNK_DIAG.UBound
-                If msfLinks.get_TextMatrix(CInt(IRowSel), CInt(Column.SiteName)) = Link.LNKD(IRangeRange).Name And Globals.LinkID = Link.LNKD(IRangeRange).LinkID Then
+            For ILink = 1 To Link.LNK_DIAG.UBound
+                If msfLinks.get_TextMatrix(CInt(IRowSel), Column.SiteName) = Link.LNKD(ILink).Name And Globals.LinkID = Link.LNKD(ILink).LinkID Then
                     AssignSelectionColor(CInt(IRowSel))
                     Exit Sub
                 End If
@@ -538,17 +534,17 @@ Public Class frmMain
         Dim ItsGeneral As Boolean
         Dim BHeaderFound As Boolean, BDetected As Boolean
         Dim BCategoryFound As Boolean, BNewLink As Boolean
-        Dim SDeleteLinks As String
+        Dim DeleteLinksAnswer As MsgBoxResult
 
         On Error Resume Next ' Recover Error
 
-        SDeleteLinks = CStr(MsgBox("Would you like to delete your current Link Manager hyperlinks?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Delete Current Links?"))
+        DeleteLinksAnswer = MsgBox("Would you like to delete your current Link Manager hyperlinks?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Delete Current Links?")
         Globals.Category = lstCategories.Text
 
-        ' Yes (6) discards all categories and links. ReDim without Preserve empties the arrays,
+        ' Yes discards all categories and links. ReDim without Preserve empties the arrays,
         ' and they are resized to the old count plus 9999 slots. Index 0 is then restored as
         ' "<ALL>".
-        If CDbl(SDeleteLinks) = 6 Then
+        If DeleteLinksAnswer = MsgBoxResult.Yes Then
             ' Reset Link Diagnostics and Variables
             ReDim Category.CATD(CInt(Category.CAT_DIAG.UBound) + 9999)
             Category.CAT_DIAG.UBound = 0
@@ -710,12 +706,9 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuFile_Delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFile_Delete.Click
-        Dim ISelectDelete As String
-
-        ISelectDelete = CStr(MsgBox("Are you sure you would like to delete all your categories and links?" & CommonTasks.rsvNL(1) & "Doing so will restore only default categories and links.", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Delete"))
-        ' 7 is No. Both counts are then zeroed and the data files deleted. Closing runs
+        ' After Yes both counts are zeroed and the data files deleted. Closing runs
         ' frmMain_Closing, which saves with those zero counts.
-        If CDbl(ISelectDelete) = 7 Then Exit Sub
+        If MsgBox("Are you sure you would like to delete all your categories and links?" & CommonTasks.rsvNL(1) & "Doing so will restore only default categories and links.", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Delete") = MsgBoxResult.No Then Exit Sub
 
         ' Remove Diagnostics
         Link.LNK_DIAG.UBound = 0
@@ -729,46 +722,46 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuFile_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFile_Save.Click
-        Dim F As Integer, SLinkName As String
+        Dim F As Integer, SData As String
 
         ' Layout written here: three fields per category (CategoryID, Name, FileCreateTime), the
         ' "+=+=+=+=+=" marker, then thirteen fields per link followed by ".", all separated by
         ' "|". mnuFile_Load_Click reads fields in exactly this order, so any field added or moved
         ' must change in both places. A "|" inside any value shifts every field after it.
         For F = 1 To Category.CAT_DIAG.UBound
-            SLinkName = SLinkName & Category.CATD(F).CategoryID & "|"
-            SLinkName = SLinkName & Category.CATD(F).Name & "|"
-            SLinkName = SLinkName & Category.CATD(F).FileCreateTime & "|"
+            SData = SData & Category.CATD(F).CategoryID & "|"
+            SData = SData & Category.CATD(F).Name & "|"
+            SData = SData & Category.CATD(F).FileCreateTime & "|"
         Next F
-        SLinkName = SLinkName & "+=+=+=+=+=" & "|"
+        SData = SData & "+=+=+=+=+=" & "|"
 
         For F = 1 To Link.LNK_DIAG.UBound
-            SLinkName = SLinkName & Link.LNKD(F).LinkID & "|"
-            SLinkName = SLinkName & Link.LNKD(F).Name & "|"
-            SLinkName = SLinkName & Link.LNKD(F).URL & "|"
-            SLinkName = SLinkName & Link.LNKD(F).CategoryID & "|"
-            SLinkName = SLinkName & Link.LNKD(F).FileCreateTime & "|"
-            SLinkName = SLinkName & Link.LNKD(F).LastVisit & "|"
-            SLinkName = SLinkName & Link.LNKD(F).TotalCount & "|"
-            SLinkName = SLinkName & Link.LNKD(F).MonthCount & "|"
-            SLinkName = SLinkName & Link.LNKD(F).MonthCountAvg & "|"
-            SLinkName = SLinkName & Link.LNKD(F).MonthCounter & "|"
-            SLinkName = SLinkName & Link.LNKD(F).Login & "|"
-            SLinkName = SLinkName & Link.LNKD(F).Password & "|"
-            SLinkName = SLinkName & Link.LNKD(F).MonthMemory & "|"
-            SLinkName = SLinkName & "."
+            SData = SData & Link.LNKD(F).LinkID & "|"
+            SData = SData & Link.LNKD(F).Name & "|"
+            SData = SData & Link.LNKD(F).URL & "|"
+            SData = SData & Link.LNKD(F).CategoryID & "|"
+            SData = SData & Link.LNKD(F).FileCreateTime & "|"
+            SData = SData & Link.LNKD(F).LastVisit & "|"
+            SData = SData & Link.LNKD(F).TotalCount & "|"
+            SData = SData & Link.LNKD(F).MonthCount & "|"
+            SData = SData & Link.LNKD(F).MonthCountAvg & "|"
+            SData = SData & Link.LNKD(F).MonthCounter & "|"
+            SData = SData & Link.LNKD(F).Login & "|"
+            SData = SData & Link.LNKD(F).Password & "|"
+            SData = SData & Link.LNKD(F).MonthMemory & "|"
+            SData = SData & "."
 
             ' Records are joined with "|", but nothing follows the final ".". So one category and
             ' one link give "1|General|T|+=+=+=+=+=|7|News|…|.", where the link has fourteen
             ' fields counting the ".".
-            If F < Link.LNK_DIAG.UBound Then SLinkName = SLinkName & "|"
+            If F < Link.LNK_DIAG.UBound Then SData = SData & "|"
         Next
 
 
-        SaveFileDialog.FileName = CStr(GetSetting("Jalveto", "Link_Manager", "SaveFileLocation", ""))
+        SaveFileDialog.FileName = GetSetting("Jalveto", "Link_Manager", "SaveFileLocation", "")
         If SaveFileDialog.ShowDialog() = DialogResult.Cancel Then Exit Sub
         If CommonTasks.String_IsEmpty(SaveFileDialog.FileName) = True Then Exit Sub
-        CommonTasks.Save_DataTextFile(SaveFileDialog.FileName, SLinkName)
+        CommonTasks.Save_DataTextFile(SaveFileDialog.FileName, SData)
         SaveSetting("Jalveto", "Link_Manager", "SaveFileLocation", SaveFileDialog.FileName)
 
         MsgBox("Link Manager file was saved!", MsgBoxStyle.Exclamation, "Saved")
@@ -778,19 +771,18 @@ Public Class frmMain
         Dim A As Double, SData As String, ILoadLink As Double                             ' Variables for loading data
         Dim HaveFieldCount As Double
         Dim ICat As Integer, ILink As Integer
-        Dim IiDirectory As Integer
-        Dim SEraseExistingData As String
+        Dim INewIndex As Integer
         Dim SLink_URL As String, SLink_Login As String, SLink_Password As String
         Dim SLink_Visit As String, SLink_Total As String
         Dim SLink_CategoryID As String, SLink_LinkID As String, SLink_Count As String, SLink_CountAv As String, SLink_CountTimer As String
         Dim SLink_MonthMemory As String
         Dim SLink_CategoryName As String, SLink_Date As String
-        Dim BuildOutlookNode As Boolean
+        Dim BIncludeStatistics As Boolean
         Dim BCategoryIDResult As Boolean, BCategoryBack As Boolean, BCategoryResult As Boolean
         Dim BLinkIDResult As Boolean, BLinkResult As Boolean, BURLResult As Boolean, BLinkIDBack As Boolean
         Dim DataHolder() As String
 
-        OpenFileDialog.FileName = CStr(GetSetting("Jalveto", "Link_Manager", "SaveFileLocation", ""))
+        OpenFileDialog.FileName = GetSetting("Jalveto", "Link_Manager", "SaveFileLocation", "")
         If OpenFileDialog.ShowDialog() = DialogResult.Cancel Then Exit Sub
 
         If CommonTasks.String_IsEmpty(OpenFileDialog.FileName) = True Then Exit Sub
@@ -799,10 +791,9 @@ Public Class frmMain
         HaveFieldCount = CommonTasks.Get_FieldCount(SData)
         ReDim DataHolder(HaveFieldCount)
 
-        SEraseExistingData = CStr(MsgBox("Would you like to clear your existing categories and links?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Erase Existing Data?"))
-        ' Yes (6) replaces both arrays with 10000 empty slots. Index 0 is the "<ALL>" entry and
+        ' Yes replaces both arrays with 10000 empty slots. Index 0 is the "<ALL>" entry and
         ' real records start at 1.
-        If CDbl(SEraseExistingData) = 6 Then
+        If MsgBox("Would you like to clear your existing categories and links?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Erase Existing Data?") = MsgBoxResult.Yes Then
             ReDim Category.CATD(9999)
             Category.CATD(0).Name = "<ALL>"
             Category.CAT_DIAG.LBound = 1
@@ -812,10 +803,9 @@ Public Class frmMain
             Link.LNK_DIAG.UBound = 0
         End If
 
-        ' Answering No (7) imports the links without their visit statistics.
-        SEraseExistingData = CStr(MsgBox("Would you like to include pre-existing statistics from your uploading categories and links?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Erase Existing Data?"))
-        BuildOutlookNode = True
-        If CDbl(SEraseExistingData) = 7 Then BuildOutlookNode = False
+        ' Answering No imports the links without their visit statistics.
+        BIncludeStatistics = True
+        If MsgBox("Would you like to include pre-existing statistics from your uploading categories and links?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Erase Existing Data?") = MsgBoxResult.No Then BIncludeStatistics = False
 
         CommonTasks.Sequential_Get_Field_String = SData
 
@@ -852,15 +842,15 @@ Public Class frmMain
 
                     If BCategoryBack = False Then
                         Category.CAT_DIAG.UBound += 1
-                        IiDirectory = CInt(Category.CAT_DIAG.UBound)
-                        Category.CATD(IiDirectory).Name = SLink_CategoryName
-                        Category.CATD(IiDirectory).FileCreateTime = SLink_Date
+                        INewIndex = CInt(Category.CAT_DIAG.UBound)
+                        Category.CATD(INewIndex).Name = SLink_CategoryName
+                        Category.CATD(INewIndex).FileCreateTime = SLink_Date
 
                         ' See if CategoryID was found in memory
                         If BLinkIDBack = True Then
-                            Category.CATD(IiDirectory).CategoryID = Globals.AssignCategoryID()
+                            Category.CATD(INewIndex).CategoryID = Globals.AssignCategoryID()
                         Else
-                            Category.CATD(IiDirectory).CategoryID = SLink_CategoryID
+                            Category.CATD(INewIndex).CategoryID = SLink_CategoryID
                         End If
                     End If
                     SLink_CategoryID = ""
@@ -923,46 +913,46 @@ Public Class frmMain
 
                     If BLinkResult = False And BURLResult = False Then
                         Link.LNK_DIAG.UBound += 1
-                        IiDirectory = CInt(Link.LNK_DIAG.UBound)
+                        INewIndex = CInt(Link.LNK_DIAG.UBound)
 
                         ' See if LinkID was found in memory
                         If BLinkIDBack = True Then
-                            Link.LNKD(IiDirectory).LinkID = Globals.AssignLinkID()
+                            Link.LNKD(INewIndex).LinkID = Globals.AssignLinkID()
                         Else
-                            Link.LNKD(IiDirectory).LinkID = SLink_LinkID
+                            Link.LNKD(INewIndex).LinkID = SLink_LinkID
                         End If
 
-                        Link.LNKD(IiDirectory).Name = SLink_CategoryName
-                        Link.LNKD(IiDirectory).URL = SLink_URL
+                        Link.LNKD(INewIndex).Name = SLink_CategoryName
+                        Link.LNKD(INewIndex).URL = SLink_URL
 
                         ' Category ID
                         For ICat = 1 To Category.CAT_DIAG.UBound
                             ' The imported CategoryID is kept only when a loaded category has that
                             ' id. Otherwise the link goes to General, and if there is no General
                             ' category either, the link's CategoryID is not assigned here.
-                            If Category.CATD(ICat).CategoryID = SLink_CategoryID Then BCategoryResult = True : Link.LNKD(IiDirectory).CategoryID = SLink_CategoryID : Exit For
+                            If Category.CATD(ICat).CategoryID = SLink_CategoryID Then BCategoryResult = True : Link.LNKD(INewIndex).CategoryID = SLink_CategoryID : Exit For
                         Next ICat
 
                         ' Sets General Category as default
                         If BCategoryResult = False Then
                             For ICat = 1 To Category.CAT_DIAG.UBound
-                                If Category.CATD(ICat).Name = "General" Then Link.LNKD(IiDirectory).CategoryID = Category.CATD(ICat).CategoryID : Exit For
+                                If Category.CATD(ICat).Name = "General" Then Link.LNKD(INewIndex).CategoryID = Category.CATD(ICat).CategoryID : Exit For
                             Next ICat
                         End If
-                        Link.LNKD(IiDirectory).FileCreateTime = SLink_Date
-                        If BuildOutlookNode = True Then
+                        Link.LNKD(INewIndex).FileCreateTime = SLink_Date
+                        If BIncludeStatistics = True Then
                             ' Statistics
-                            Link.LNKD(IiDirectory).LastVisit = SLink_Visit
-                            Link.LNKD(IiDirectory).TotalCount = SLink_Total
-                            Link.LNKD(IiDirectory).MonthCount = SLink_Count
-                            Link.LNKD(IiDirectory).MonthCountAvg = SLink_CountAv
-                            Link.LNKD(IiDirectory).MonthCounter = SLink_CountTimer
+                            Link.LNKD(INewIndex).LastVisit = SLink_Visit
+                            Link.LNKD(INewIndex).TotalCount = SLink_Total
+                            Link.LNKD(INewIndex).MonthCount = SLink_Count
+                            Link.LNKD(INewIndex).MonthCountAvg = SLink_CountAv
+                            Link.LNKD(INewIndex).MonthCounter = SLink_CountTimer
                         End If
                         ' Login, password and MonthMemory are copied whatever the statistics
-                        ' answer was. Only the five visit statistics depend on BuildOutlookNode.
-                        Link.LNKD(IiDirectory).Login = SLink_Login
-                        Link.LNKD(IiDirectory).Password = SLink_Password
-                        Link.LNKD(IiDirectory).MonthMemory = SLink_MonthMemory
+                        ' answer was. Only the five visit statistics depend on BIncludeStatistics.
+                        Link.LNKD(INewIndex).Login = SLink_Login
+                        Link.LNKD(INewIndex).Password = SLink_Password
+                        Link.LNKD(INewIndex).MonthMemory = SLink_MonthMemory
                     End If
 
                     ' Force null
